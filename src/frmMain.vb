@@ -66,6 +66,7 @@ Public Class frmMain
     Dim ResNames As Array = Nothing
     Dim sName As String = ""
     Dim sSize As String = ""
+    Dim objImage As Image = Nothing
 
     Try
 
@@ -112,8 +113,11 @@ Public Class frmMain
               sSize = ""
               'Testen ob ein Bild vorhanden ist
               If iIndex < objImageList.Images.Count Then
-                If objImageList.Images(iIndex).Width <> 16 Or objImageList.Images(iIndex).Height <> 16 Then
-                  sSize = " (" & objImageList.Images(iIndex).Width & " x " & objImageList.Images(iIndex).Height & ")"
+                ' The size is read from the picture itself, since the ImageList hands back copies
+                ' scaled to its ImageSize.
+                objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons16))
+                If objImage.Width <> 16 Or objImage.Height <> 16 Then
+                  sSize = " (" & objImage.Width & " x " & objImage.Height & ")"
                 End If
                 ' The text is the name plus the enum's numeric value, not its position. For
                 ' example, name Close with value 7 and a 20 x 20 image gives "Close (7) (20 x
@@ -155,8 +159,9 @@ Public Class frmMain
               sSize = ""
               'Testen ob ein Bild vorhanden ist
               If iIndex < objImageList.Images.Count Then
-                If objImageList.Images(iIndex).Width <> 19 Or objImageList.Images(iIndex).Height <> 16 Then
-                  sSize = " (" & objImageList.Images(iIndex).Width & " x " & objImageList.Images(iIndex).Height & ")"
+                objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons19))
+                If objImage.Width <> 19 Or objImage.Height <> 16 Then
+                  sSize = " (" & objImage.Width & " x " & objImage.Height & ")"
                 End If
                 lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, iIndex)
               End If
@@ -193,8 +198,9 @@ Public Class frmMain
               sSize = ""
               'Testen ob ein Bild vorhanden ist
               If iIndex < objImageList.Images.Count Then
-                If objImageList.Images(iIndex).Width <> 32 Or objImageList.Images(iIndex).Height <> 32 Then
-                  sSize = " (" & objImageList.Images(iIndex).Width & " x " & objImageList.Images(iIndex).Height & ")"
+                objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons32))
+                If objImage.Width <> 32 Or objImage.Height <> 32 Then
+                  sSize = " (" & objImage.Width & " x " & objImage.Height & ")"
                 End If
                 lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, iIndex)
               End If
@@ -231,8 +237,9 @@ Public Class frmMain
               sSize = ""
               'Testen ob ein Bild vorhanden ist
               If iIndex < objImageList.Images.Count Then
-                If objImageList.Images(iIndex).Width <> 64 Or objImageList.Images(iIndex).Height <> 64 Then
-                  sSize = " (" & objImageList.Images(iIndex).Width & " x " & objImageList.Images(iIndex).Height & ")"
+                objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons64))
+                If objImage.Width <> 64 Or objImage.Height <> 64 Then
+                  sSize = " (" & objImage.Width & " x " & objImage.Height & ")"
                 End If
                 lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, iIndex)
               End If
@@ -269,8 +276,9 @@ Public Class frmMain
               sSize = ""
               'Testen ob ein Bild vorhanden ist
               If iIndex < objImageList.Images.Count Then
-                If objImageList.Images(iIndex).Width <> 128 Or objImageList.Images(iIndex).Height <> 128 Then
-                  sSize = " (" & objImageList.Images(iIndex).Width & " x " & objImageList.Images(iIndex).Height & ")"
+                objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons))
+                If objImage.Width <> 128 Or objImage.Height <> 128 Then
+                  sSize = " (" & objImage.Width & " x " & objImage.Height & ")"
                 End If
                 lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, iIndex)
               End If
