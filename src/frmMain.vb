@@ -61,7 +61,7 @@ Public Class frmMain
   Private Sub FillImages()
 
     Dim objRes As New clsRessourcen
-    Dim objImageList As ImageList = Nothing
+    Dim objImageList As ImageList = lst_Images.LargeImageList
     Dim ResValues As Array = Nothing
     Dim ResNames As Array = Nothing
     Dim sName As String = ""
@@ -83,7 +83,7 @@ Public Class frmMain
 
           ResValues = [Enum].GetValues(GetType(eIcons16))
           ResNames = [Enum].GetNames(GetType(eIcons16))
-          ' A new ImageList is built on every call and replaces the one the ListView held.
+          ' The ImageList the ListView holds is cleared and used again; the first call builds it.
           If objImageList Is Nothing Then objImageList = New ImageList
 
           ' Fill in the ImageList object that the ListView uses.
@@ -93,7 +93,7 @@ Public Class frmMain
             .ImageSize = New Size(16, 16)
             With .Images
               ' Enum values without an image are skipped, so Images.Count can be smaller than the
-              ' number of enum names. The check further down stops at Images.Count.
+              ' number of enum names. The list below skips the same values.
               For iIndex As eIcons16 = ResValues.GetLowerBound(0) To ResValues.GetUpperBound(0)
                 If objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons16)) IsNot Nothing Then
                   .Add(objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons16)))
@@ -112,17 +112,18 @@ Public Class frmMain
               sName = ResNames.GetValue(iIndex).ToString
               sSize = ""
               'Testen ob ein Bild vorhanden ist
-              If iIndex < objImageList.Images.Count Then
+              objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons16))
+              If objImage IsNot Nothing Then
                 ' The size is read from the picture itself, since the ImageList hands back copies
                 ' scaled to its ImageSize.
-                objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons16))
                 If objImage.Width <> 16 Or objImage.Height <> 16 Then
                   sSize = " (" & objImage.Width & " x " & objImage.Height & ")"
                 End If
                 ' The text is the name plus the enum's numeric value, not its position. For
                 ' example, name Close with value 7 and a 20 x 20 image gives "Close (7) (20 x
-                ' 20)". The image index is the position.
-                lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, iIndex)
+                ' 20)". Only values with an image are listed, so the image index is the number of
+                ' items listed before.
+                lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, lst_Images.Items.Count)
 
               End If
             Next
@@ -158,12 +159,12 @@ Public Class frmMain
               sName = ResNames.GetValue(iIndex).ToString
               sSize = ""
               'Testen ob ein Bild vorhanden ist
-              If iIndex < objImageList.Images.Count Then
-                objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons19))
+              objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons19))
+              If objImage IsNot Nothing Then
                 If objImage.Width <> 19 Or objImage.Height <> 16 Then
                   sSize = " (" & objImage.Width & " x " & objImage.Height & ")"
                 End If
-                lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, iIndex)
+                lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, lst_Images.Items.Count)
               End If
             Next
           End If
@@ -197,12 +198,12 @@ Public Class frmMain
               sName = ResNames.GetValue(iIndex).ToString
               sSize = ""
               'Testen ob ein Bild vorhanden ist
-              If iIndex < objImageList.Images.Count Then
-                objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons32))
+              objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons32))
+              If objImage IsNot Nothing Then
                 If objImage.Width <> 32 Or objImage.Height <> 32 Then
                   sSize = " (" & objImage.Width & " x " & objImage.Height & ")"
                 End If
-                lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, iIndex)
+                lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, lst_Images.Items.Count)
               End If
             Next
           End If
@@ -236,12 +237,12 @@ Public Class frmMain
               sName = ResNames.GetValue(iIndex).ToString
               sSize = ""
               'Testen ob ein Bild vorhanden ist
-              If iIndex < objImageList.Images.Count Then
-                objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons64))
+              objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons64))
+              If objImage IsNot Nothing Then
                 If objImage.Width <> 64 Or objImage.Height <> 64 Then
                   sSize = " (" & objImage.Width & " x " & objImage.Height & ")"
                 End If
-                lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, iIndex)
+                lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, lst_Images.Items.Count)
               End If
             Next
           End If
@@ -275,12 +276,12 @@ Public Class frmMain
               sName = ResNames.GetValue(iIndex).ToString
               sSize = ""
               'Testen ob ein Bild vorhanden ist
-              If iIndex < objImageList.Images.Count Then
-                objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons))
+              objImage = objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons))
+              If objImage IsNot Nothing Then
                 If objImage.Width <> 128 Or objImage.Height <> 128 Then
                   sSize = " (" & objImage.Width & " x " & objImage.Height & ")"
                 End If
-                lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, iIndex)
+                lst_Images.Items.Add(sName & " (" & CInt(ResValues.GetValue(iIndex)) & ")" & sSize, lst_Images.Items.Count)
               End If
             Next
           End If
@@ -301,7 +302,7 @@ Public Class frmMain
       End Select
 
     Catch ex As Exception
-      MessageBox.Show(ex.InnerException.ToString, "Ressourcen-Viewer", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+      MessageBox.Show(If(ex.InnerException, ex).ToString, "Ressourcen-Viewer", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     Finally
 
       'Aktualisieren freigeben

@@ -5,7 +5,7 @@ Imports Xunit
 ''' <summary>
 ''' Drives the real frmMain as the program starts it, reaching its controls by name. The expected
 ''' texts are the stand-in library's icons: "Name (value)", with the size where the picture is not
-''' of its group's size (Close is 20 x 20 in Icons16).
+''' of its group's size (Close is 20 x 20 in Icons16). Mail in Icons32 has no picture and is not listed.
 ''' </summary>
 Public Class frmMainTests
 
@@ -45,6 +45,7 @@ Public Class frmMainTests
       Assert.Equal(sTexts, ItemTexts(frm))
       Assert.Equal(New Size(iWidth, iHeight), lst.LargeImageList.ImageSize)
       Assert.Equal(lst.Items.Count, lst.LargeImageList.Images.Count)
+      Assert.Equal(Enumerable.Range(0, lst.Items.Count), lst.Items.Cast(Of ListViewItem).Select(Function(objItem) objItem.ImageIndex))
     End Using
   End Sub
 

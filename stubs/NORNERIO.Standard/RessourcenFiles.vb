@@ -1,5 +1,6 @@
 ' Stand-in for the maker's library NORNERIO.Standard: a few icons of each size group, each a blank
-' placeholder picture embedded in this assembly as Images\<group>.<member>.png.
+' placeholder picture embedded in this assembly as Images\<group>.<member>.png. eIcons32.Mail has
+' no picture.
 Imports System.Drawing
 
 Namespace RessourcenFiles
@@ -21,6 +22,7 @@ Namespace RessourcenFiles
   Public Enum eIcons32
     Folder = 2
     Document = 6
+    Mail = 7
     Printer = 11
   End Enum
 
