@@ -94,7 +94,7 @@ Public Class frmMain
             With .Images
               ' Enum values without an image are skipped, so Images.Count can be smaller than the
               ' number of enum names. The list below skips the same values.
-              For iIndex As eIcons16 = ResValues.GetLowerBound(0) To ResValues.GetUpperBound(0)
+              For iIndex As Integer = ResValues.GetLowerBound(0) To ResValues.GetUpperBound(0)
                 If objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons16)) IsNot Nothing Then
                   .Add(objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons16)))
                 End If
@@ -142,7 +142,7 @@ Public Class frmMain
             ' This group is not square. The size check below compares against 19 x 16.
             .ImageSize = New Size(19, 16)
             With .Images
-              For iIndex As eIcons19 = ResValues.GetLowerBound(0) To ResValues.GetUpperBound(0)
+              For iIndex As Integer = ResValues.GetLowerBound(0) To ResValues.GetUpperBound(0)
                 If objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons19)) IsNot Nothing Then
                   .Add(objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons19)))
                 End If
@@ -181,7 +181,7 @@ Public Class frmMain
             .ColorDepth = ColorDepth.Depth32Bit
             .ImageSize = New Size(32, 32)
             With .Images
-              For iIndex As eIcons32 = ResValues.GetLowerBound(0) To ResValues.GetUpperBound(0)
+              For iIndex As Integer = ResValues.GetLowerBound(0) To ResValues.GetUpperBound(0)
                 If objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons32)) IsNot Nothing Then
                   .Add(objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons32)))
                 End If
@@ -220,7 +220,7 @@ Public Class frmMain
             .ColorDepth = ColorDepth.Depth32Bit
             .ImageSize = New Size(64, 64)
             With .Images
-              For iIndex As eIcons64 = ResValues.GetLowerBound(0) To ResValues.GetUpperBound(0)
+              For iIndex As Integer = ResValues.GetLowerBound(0) To ResValues.GetUpperBound(0)
                 If objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons64)) IsNot Nothing Then
                   .Add(objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons64)))
                 End If
@@ -259,7 +259,7 @@ Public Class frmMain
             .ColorDepth = ColorDepth.Depth32Bit
             .ImageSize = New Size(128, 128)
             With .Images
-              For iIndex As eIcons = ResValues.GetLowerBound(0) To ResValues.GetUpperBound(0)
+              For iIndex As Integer = ResValues.GetLowerBound(0) To ResValues.GetUpperBound(0)
                 If objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons)) IsNot Nothing Then
                   .Add(objRes.GetImage(CType(ResValues.GetValue(iIndex), eIcons)))
                 End If
